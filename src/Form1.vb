@@ -96,9 +96,6 @@ Public Class Form1
                 Timer1.Start()
             ElseIf FileList(0).ToLower.EndsWith(".edi") Then
                 LoadBAPLIE(FileList(0))
-                savedLabel.Text = "DATA LOADED"
-                savedLabel.Visible = True
-                Timer1.Start()
             Else
                 MsgBox("Format of this file not supported.")
             End If
@@ -162,9 +159,6 @@ Public Class Form1
                     Timer1.Start()
                 ElseIf FLoad.EndsWith(".edi") Then
                     LoadBAPLIE(FLoad)
-                    savedLabel.Text = "DATA LOADED"
-                    savedLabel.Visible = True
-                    Timer1.Start()
                 Else
                     MsgBox("Format of this file not supported.")
                 End If
@@ -747,6 +741,7 @@ Public Class Form1
     Private Sub BAPLIEToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BAPLIEToolStripMenuItem.Click
         Using ofd As New OpenFileDialog With {.Title = "Open BAPLIE", .Filter = "Baplie file(*.edi)|*.edi"}
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
+                LoadBAPLIE(ofd.FileName)
             End If
         End Using
     End Sub
