@@ -362,8 +362,15 @@ Public Class Form1
             Select Case DGV.CurrentCell.ColumnIndex
                 ' Enter on the LQ (8) and MP (15) check box columns sends a Space press, which
                 ' toggles the check box. Enter on the PG column (12) opens the packing group list.
-                ' SuppressKeyPress keeps the grid from moving to the next row.
-                Case 8, 15 : Send_Key_Press(Keys.Space)
+                ' SuppressKeyPress keeps the grid from moving to the next row. Mono's grid moves
+                ' all the same, so the Space press waits until the key is handled and goes to the
+                ' cell that was current.
+                Case 8, 15
+                    Dim Cell = DGV.CurrentCell
+                    BeginInvoke(Sub()
+                                    DGV.CurrentCell = Cell
+                                    Send_Key_Press(Keys.Space)
+                                End Sub)
                 Case 12 : ShowPGList()
             End Select
             e.SuppressKeyPress = True
