@@ -144,20 +144,20 @@ Public Class Form1
 
         ' Argument 1 is a file passed at start. Without one, the last SAVE is reloaded.
         If Environment.GetCommandLineArgs.Count > 1 Then
-            Dim FLoad = Environment.GetCommandLineArgs()(1).ToLower
+            Dim FLoad = Environment.GetCommandLineArgs()(1)
 
             Try
-                If FLoad.EndsWith(".dago") Then
+                If FLoad.ToLower.EndsWith(".dago") Then
                     LoadTableData(FLoad)
                     savedLabel.Text = "DATA LOADED"
                     savedLabel.Visible = True
                     Timer1.Start()
-                ElseIf FLoad.EndsWith(".cxml") Then
+                ElseIf FLoad.ToLower.EndsWith(".cxml") Then
                     LoadCXML(FLoad)
                     savedLabel.Text = "DATA LOADED"
                     savedLabel.Visible = True
                     Timer1.Start()
-                ElseIf FLoad.EndsWith(".edi") Then
+                ElseIf FLoad.ToLower.EndsWith(".edi") Then
                     LoadBAPLIE(FLoad)
                 Else
                     MsgBox("Format of this file not supported.")

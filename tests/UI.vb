@@ -90,4 +90,57 @@ Module UI
     Function Rows(Main As Form1) As String()
         Return Main.DGV.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.Value)))).ToArray
     End Function
+
+    ''' <summary>Three goods in two containers, as a user fills them in.</summary>
+    Public ReadOnly Cargo As Object()() = {
+        New Object() {"ABCU1234567", "22G1", "DEHAM", "NLRTM", "1230", "1000", "10", "Drums", True, "11", "REF1", "+49 40 123", "2", "3", "6.1", False, "METHANOL", "F-E, S-D", ""},
+        New Object() {"ABCU1234567", "22G1", "DEHAM", "NLRTM", "3082", "500", "5", "Boxes", False, "", "", "", "3", "9", "", True, "ENVIRONMENTALLY HAZARDOUS SUBSTANCE, LIQUID, N.O.S.", "F-A, S-F", ""},
+        New Object() {"DEFU7654321", "45G1", "DEHAM", "USNYC", "1005", "200", "1", "Cylinder", False, "", "", "", "-", "2.3", "8", False, "AMMONIA, ANHYDROUS", "F-C, S-U", ""}}
+
+    Sub AddCargo(Main As Form1)
+        For Each Row In Cargo
+            Main.DGV.Rows.Add(Row)
+        Next
+    End Sub
+
+    ''' <summary>Types a value into a grid cell and leaves the cell, as a user does.</summary>
+    Sub TypeInto(Main As Form1, Row As Integer, Column As Integer, Value As String)
+        Main.DGV.CurrentCell = Main.DGV.Rows(Row).Cells(Column)
+        Main.DGV.BeginEdit(True)
+        Main.DGV.EditingControl.Text = Value
+        Main.DGV.EndEdit()
+    End Sub
+
+    Function Run(Tool As String, Arguments As String) As String
+        Using Command = Process.Start(New ProcessStartInfo(Tool, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim Output = Command.StandardOutput.ReadToEndAsync
+            Command.WaitForExit(30000)
+            Return Output.Result.Trim
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Starts the program itself in its folder, with these arguments and the database imported, and
+    ''' returns the current cell of its grid, copied with Ctrl+C once its window shows.
+    ''' </summary>
+    Function CopyFromProgram(ParamArray Arguments() As String) As String
+        StartForm1()
+        CloseForm1()
+        Pump()
+        Dim Program = Process.Start(New ProcessStartInfo("mono", String.Join(" ", {"DaGoManager.exe"}.Concat(Arguments.Select(Function(a) """" & a & """")))) With {.WorkingDirectory = Folder, .UseShellExecute = False})
+        Try
+            Dim Window = Run("xdotool", "search --sync --onlyvisible --name ^DaGoManager").Split(vbLf).Last
+            Pump(1000)
+            For Attempt = 1 To 20
+                Run("xdotool", "windowfocus --sync " & Window & " key ctrl+c")
+                Dim Copied = Run("xclip", "-o -selection clipboard")
+                If Copied <> "" Then Return Copied
+                Pump(250)
+            Next
+            Return ""
+        Finally
+            Program.Kill()
+            Program.WaitForExit()
+        End Try
+    End Function
 End Module
