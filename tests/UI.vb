@@ -112,7 +112,7 @@ Module UI
     End Sub
 
     Function Run(Tool As String, Arguments As String) As String
-        Using Command = Process.Start(New ProcessStartInfo(Tool, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Using Command = Process.Start(New ProcessStartInfo(Tool, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
             Dim Output = Command.StandardOutput.ReadToEndAsync
             Command.WaitForExit(30000)
             Return Output.Result.Trim
