@@ -57,19 +57,24 @@ Public Class GridTests
         Try
             Main.ToolStripButton1.PerformClick()
             Assert.True(Main.ToolStripButton2.Enabled)
+            Answer("Yes")
+            Main.ToolStripButton2.PerformClick()
+            Assert.Equal(0, Main.DGV.Rows.Count)
+            Assert.False(Main.ToolStripButton2.Enabled)
+
+            Main.ToolStripButton1.PerformClick()
             AddCargo(Main)
-            Main.DGV.CurrentCell = Main.DGV.Rows(0).Cells(0)
+            Main.DGV.CurrentCell = Main.DGV.Rows(3).Cells(0)
             Answer("No")
             Main.ToolStripButton2.PerformClick()
             Assert.Equal({"3", "4"}, {Main.containersStatus.Text, Main.goodsStatus.Text})
             Answer("Yes")
             Main.ToolStripButton2.PerformClick()
             Assert.Equal({"2", "3"}, {Main.containersStatus.Text, Main.goodsStatus.Text})
-            Assert.Equal("ABCU1234567", Main.DGV.Rows(0).Cells(0).Value)
+            Assert.Equal("ABCU1234567", Main.DGV.Rows(2).Cells(0).Value)
             Answer("Yes")
             Main.ToolStripButton3.PerformClick()
             Assert.Equal({"0", "0"}, {Main.containersStatus.Text, Main.goodsStatus.Text})
-            Assert.False(Main.ToolStripButton2.Enabled)
         Finally
             CloseForm1()
         End Try
