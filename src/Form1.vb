@@ -201,7 +201,9 @@ Public Class Form1
             ' Columns 8 and 15 are check box cells, so an empty field becomes "False".
             If sLine(8) = "" Then sLine(8) = "False"
             If sLine(15) = "" Then sLine(15) = "False"
-            DGV.Rows.Add(sLine)
+            Dim Row = DGV.Rows(DGV.Rows.Add(sLine))
+            Row.Cells(8).Value = CBool(sLine(8))
+            Row.Cells(15).Value = CBool(sLine(15))
         Next
         If DGV.Rows.Count = 0 Then
             ToolStripButton2.Enabled = False
@@ -564,7 +566,7 @@ Public Class Form1
                             Case "NetWeight" : DGV.Rows(rowCount).Cells(5).Value = xNode2.InnerText
                             Case "NoOfPacking" : DGV.Rows(rowCount).Cells(6).Value = xNode2.InnerText
                             Case "PackageType" : DGV.Rows(rowCount).Cells(7).Value = xNode2.InnerText
-                            Case "LimitedQuantity" : DGV.Rows(rowCount).Cells(8).Value = xNode2.InnerText
+                            Case "LimitedQuantity" : DGV.Rows(rowCount).Cells(8).Value = CBool(xNode2.InnerText)
                             Case "FlashPointMin" : DGV.Rows(rowCount).Cells(9).Value = xNode2.InnerText
                             Case "PlannerRNTxt" : DGV.Rows(rowCount).Cells(10).Value = xNode2.InnerText
                             Case "EmergencyPhone" : DGV.Rows(rowCount).Cells(11).Value = xNode2.InnerText
@@ -607,6 +609,7 @@ Public Class Form1
 
 
         Next
+        If DGV.Rows.Count > 0 Then ToolStripButton2.Enabled = True Else ToolStripButton2.Enabled = False
     End Sub
 
     ''' <summary>

@@ -6,6 +6,11 @@ Public Class FileTests
         Return Rows.Select(Function(r) r.ToLower).ToArray
     End Function
 
+    ''' <summary>The LQ box of the first good and the MP box of the 3082, as the grid holds them.</summary>
+    Private Shared Function Checks(Main As Form1) As Object()
+        Return {Main.DGV.Rows(0).Cells(8).Value, Main.DGV.Rows(1).Cells(15).Value}
+    End Function
+
     <Fact>
     Public Sub SaveWritesTheTableThatTheNextStartShows()
         Dim Main = StartForm1()
@@ -34,6 +39,7 @@ Public Class FileTests
             AnswerFile(Table)
             Main.ToolStripMenuItem1.PerformClick()
             Assert.Equal(Before, Rows(Main))
+            Assert.Equal(New Object() {True, True}, Checks(Main))
         Finally
             CloseForm1()
         End Try
@@ -65,6 +71,8 @@ Public Class FileTests
             AnswerFile(Cxml)
             Main.ToolStripMenuItem2.PerformClick()
             Assert.Equal(Lower(Before), Lower(Rows(Main)))
+            Assert.Equal(New Object() {True, True}, Checks(Main))
+            Assert.True(Main.ToolStripButton2.Enabled)
         Finally
             CloseForm1()
         End Try
