@@ -11,6 +11,21 @@ Public Class FileTests
         Return {Main.DGV.Rows(0).Cells(8).Value, Main.DGV.Rows(1).Cells(15).Value}
     End Function
 
+    ''' <summary>A SAVE AS item, answered with this file, which is written anew.</summary>
+    Private Shared Sub SaveAs(Item As ToolStripItem, FileName As String)
+        File.Delete(FileName)
+        AnswerFile(FileName)
+        Item.PerformClick()
+    End Sub
+
+    ''' <summary>NEW, confirmed, then an OPEN item answered with this file.</summary>
+    Private Shared Sub Reopen(Main As Form1, Item As ToolStripItem, FileName As String)
+        Answer("Yes")
+        Main.ToolStripButton3.PerformClick()
+        AnswerFile(FileName)
+        Item.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub SaveWritesTheTableThatTheNextStartShows()
         Dim Main = StartForm1()
@@ -31,13 +46,8 @@ Public Class FileTests
             AddCargo(Main)
             Dim Before = Rows(Main)
             Dim Table = Path.Combine(Folder, "table.dago")
-            File.Delete(Table)
-            AnswerFile(Table)
-            Main.DagoTabledagoToolStripMenuItem.PerformClick()
-            Answer("Yes")
-            Main.ToolStripButton3.PerformClick()
-            AnswerFile(Table)
-            Main.ToolStripMenuItem1.PerformClick()
+            SaveAs(Main.DagoTabledagoToolStripMenuItem, Table)
+            Reopen(Main, Main.ToolStripMenuItem1, Table)
             Assert.Equal(Before, Rows(Main))
             Assert.Equal(New Object() {True, True}, Checks(Main))
         Finally
@@ -52,9 +62,7 @@ Public Class FileTests
             AddCargo(Main)
             Dim Before = Rows(Main)
             Dim Cxml = Path.Combine(Folder, "cargo.cxml")
-            File.Delete(Cxml)
-            AnswerFile(Cxml)
-            Main.CXMLMacs3NETToolStripMenuItem.PerformClick()
+            SaveAs(Main.CXMLMacs3NETToolStripMenuItem, Cxml)
 
             Dim Doc As New XmlDocument
             Doc.Load(Cxml)
@@ -66,10 +74,7 @@ Public Class FileTests
             Assert.Equal("0,1,0", Field("Dago", "MarPol"))
             Assert.Equal("6.1,,8", Field("Dago", "SubLabel1"))
 
-            Answer("Yes")
-            Main.ToolStripButton3.PerformClick()
-            AnswerFile(Cxml)
-            Main.ToolStripMenuItem2.PerformClick()
+            Reopen(Main, Main.ToolStripMenuItem2, Cxml)
             Assert.Equal(Lower(Before), Lower(Rows(Main)))
             Assert.Equal(New Object() {True, True}, Checks(Main))
             Assert.True(Main.ToolStripButton2.Enabled)
