@@ -3,6 +3,7 @@ Imports System.IO
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Text
 Imports System.Xml
+Imports System.Security
 
 Public Class Form1
     ''' <summary>
@@ -251,7 +252,7 @@ Public Class Form1
     Public Sub Load_Dagos(ByVal FileName As String)
         If Not File.Exists(FileName) Then Return
         Me.Dagos = New List(Of DaGo)
-        Using stream As Stream = File.Open(FileName, FileMode.Open)
+        Using stream As Stream = File.OpenRead(FileName)
             Dim formatter As New BinaryFormatter
             Me.Dagos = CType(formatter.Deserialize(stream), List(Of DaGo))
         End Using
@@ -305,7 +306,7 @@ Public Class Form1
         For i = 0 To Dagos.Count - 1
             ' Every record with this UN number is listed, one per packing group. The first grid
             ' column carries the record's index into Dagos.
-            If Dagos(i).UNNo = DGV.CurrentRow.Cells("cUN").Value Then
+            If IsNumeric(DGV.CurrentRow.Cells("cUN").Value) AndAlso Dagos(i).UNNo = DGV.CurrentRow.Cells("cUN").Value Then
                 With Packing_Groups.dgv.Rows
                     Packing_Groups.Text = String.Format("Packing Groups for UN {0}", Dagos(i).UNNo)
                     .Add(i, Dagos(i).PG.ToString.Replace(0, "-"), String.Format("{0} \ {1}", Dagos(i).Class, Dagos(i).SubClass), Dagos(i).TechName)
@@ -323,13 +324,13 @@ Public Class Form1
         On Error Resume Next
 
         ' Column 4 is the UN number. The first matching record fills columns 12 to 18, and an
-        ' unknown number clears them so nothing from the previous UN stays behind. MP gets False
+        ' unknown number, an empty cell or other text clears them so nothing from the previous UN stays behind. MP gets False
         ' rather than "" because it is a check box column.
         If e.ColumnIndex = 4 Then
             Dim Found As Boolean = False
 
             For Each item In Dagos
-                If item.UNNo = DGV.CurrentCell.Value Then
+                If IsNumeric(DGV.CurrentCell.Value) AndAlso item.UNNo = DGV.CurrentCell.Value Then
                     Found = True
                     With DGV
                         ' PG 0 is shown as "-".
@@ -405,7 +406,7 @@ Public Class Form1
         Dim Doc As New List(Of String)
 
         With Doc
-            .Add("<?xml version=""1.0"" standalone=""yes""?>")
+            .Add("<?xml version=""1.0"" encoding=""" & Encoding.Default.WebName & """ standalone=""yes""?>")
             .Add("<dsEq xmlns=""http://tempuri.org/dsEq.xsd"">")
         End With
         Dim ContNum = 0
@@ -428,10 +429,10 @@ Public Class Form1
                 With Doc
                     .Add("  <Containers>")
                     .Add("    <EID>Container-" & ContNum & "</EID>")
-                    If EID <> "" Then .Add("    <IdNumber>" & EID & "</IdNumber>")
-                    If ISO <> "" Then .Add("    <ISOType>" & ISO & "</ISOType>")
-                    If POL <> "" Then .Add("    <POL>" & POL & "</POL>")
-                    If POD <> "" Then .Add("    <POD>" & POD & "</POD>")
+                    If EID <> "" Then .Add("    <IdNumber>" & SecurityElement.Escape(EID) & "</IdNumber>")
+                    If ISO <> "" Then .Add("    <ISOType>" & SecurityElement.Escape(ISO) & "</ISOType>")
+                    If POL <> "" Then .Add("    <POL>" & SecurityElement.Escape(POL) & "</POL>")
+                    If POD <> "" Then .Add("    <POD>" & SecurityElement.Escape(POD) & "</POD>")
                     .Add("  </Containers>")
                 End With
             Else
@@ -490,16 +491,16 @@ Public Class Form1
                 .Add("    <DagoID>Dago-" & dagoCount & "</DagoID>")
                 .Add("    <EID>" & refEid & "</EID>")
                 ' Elements whose value is DBNull or empty are left out of the output.
-                If Not IsDBNull(UNum) Then If UNum <> "" Then .Add("    <UNNo>" & UNum & "</UNNo>")
-                If Not IsDBNull(Packing_Group) Then If Packing_Group <> "" Then .Add("    <PackingGroup>" & Packing_Group & "</PackingGroup>")
-                If Not IsDBNull(Net_Mass) Then If Net_Mass <> "" Then .Add("    <NetWeight>" & Net_Mass & "</NetWeight>")
-                If Not IsDBNull(N_o_P) Then If N_o_P <> "" Then .Add("    <NoOfPacking>" & N_o_P & "</NoOfPacking>")
-                If Not IsDBNull(Pack_Type) Then If Pack_Type <> "" Then .Add("    <PackageType>" & Pack_Type & "</PackageType>")
+                If Not IsDBNull(UNum) Then If UNum <> "" Then .Add("    <UNNo>" & SecurityElement.Escape(UNum) & "</UNNo>")
+                If Not IsDBNull(Packing_Group) Then If Packing_Group <> "" Then .Add("    <PackingGroup>" & SecurityElement.Escape(Packing_Group) & "</PackingGroup>")
+                If Not IsDBNull(Net_Mass) Then If Net_Mass <> "" Then .Add("    <NetWeight>" & SecurityElement.Escape(Net_Mass) & "</NetWeight>")
+                If Not IsDBNull(N_o_P) Then If N_o_P <> "" Then .Add("    <NoOfPacking>" & SecurityElement.Escape(N_o_P) & "</NoOfPacking>")
+                If Not IsDBNull(Pack_Type) Then If Pack_Type <> "" Then .Add("    <PackageType>" & SecurityElement.Escape(Pack_Type) & "</PackageType>")
                 If Not IsDBNull(LQ) Then If LQ <> "" Then .Add("    <LimitedQuantity>" & LQ & "</LimitedQuantity>")
-                If Not IsDBNull(Flash_Point) Then If Flash_Point <> "" Then .Add("    <FlashPointMin>" & Flash_Point & "</FlashPointMin>")
-                If Not IsDBNull(Plan_Hint) Then If Plan_Hint <> "" Then .Add("    <PlannerRNTxt>" & Plan_Hint & "</PlannerRNTxt>")
-                If Not IsDBNull(Emerhency_Phone) Then If Emerhency_Phone <> "" Then .Add("    <EmergencyPhone>" & Emerhency_Phone & "</EmergencyPhone>")
-                If Not IsDBNull([Class]) Then If [Class] <> "" Then .Add("    <Class>" & [Class] & "</Class>")
+                If Not IsDBNull(Flash_Point) Then If Flash_Point <> "" Then .Add("    <FlashPointMin>" & SecurityElement.Escape(Flash_Point) & "</FlashPointMin>")
+                If Not IsDBNull(Plan_Hint) Then If Plan_Hint <> "" Then .Add("    <PlannerRNTxt>" & SecurityElement.Escape(Plan_Hint) & "</PlannerRNTxt>")
+                If Not IsDBNull(Emerhency_Phone) Then If Emerhency_Phone <> "" Then .Add("    <EmergencyPhone>" & SecurityElement.Escape(Emerhency_Phone) & "</EmergencyPhone>")
+                If Not IsDBNull([Class]) Then If [Class] <> "" Then .Add("    <Class>" & SecurityElement.Escape([Class]) & "</Class>")
                 ' SubEntry and SubLabel1 are written only for a numeric sub-class such as "6.1". A
                 ' text or empty sub-class writes neither.
                 If Not IsDBNull(subClass) Then
@@ -509,8 +510,8 @@ Public Class Form1
                     End If
                 End If
                 If Not IsDBNull(Marpol) Then If Marpol <> "" Then .Add("    <MarPol>" & Marpol & "</MarPol>")
-                If Not IsDBNull(Tech_Name) Then If Tech_Name <> "" Then .Add("    <TechnicalName>" & Tech_Name & "</TechnicalName>")
-                If Not IsDBNull(EmS) Then If EmS <> "" Then .Add("    <EmS>" & EmS & "</EmS>")
+                If Not IsDBNull(Tech_Name) Then If Tech_Name <> "" Then .Add("    <TechnicalName>" & SecurityElement.Escape(Tech_Name) & "</TechnicalName>")
+                If Not IsDBNull(EmS) Then If EmS <> "" Then .Add("    <EmS>" & SecurityElement.Escape(EmS) & "</EmS>")
                 If Not IsDBNull(MFAG) Then If MFAG <> "" Then .Add("    <MFAG>" & MFAG & "</MFAG>")
                 .Add("  </Dago>")
             End With
@@ -638,9 +639,15 @@ Public Class Form1
             Text.Add(Join(CSV_row, vbTab))
         Next
 
+        Err.Clear()
         IO.File.WriteAllLines(CurrTableFile, Text, Encoding.Default)
 
-        savedLabel.Text = "SAVED"
+        If Err.Number = 0 Then
+            savedLabel.Text = "SAVED"
+        Else
+            MsgBox("File was not saved due to following error:" & vbCrLf & Err.Description, MsgBoxStyle.Critical)
+            savedLabel.Text = "!!!   NOT SAVED   !!!"
+        End If
         savedLabel.Visible = True
         Timer1.Start()
 
@@ -678,13 +685,15 @@ Public Class Form1
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         Using ofd As New OpenFileDialog With {.Title = "Open CXML", .Filter = "CXML Cargo Date(*.cxml)|*.cxml"}
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
-
-                LoadCXML(ofd.FileName)
-                UpdateStatus()
-                savedLabel.Text = "DATA LOADED"
-                savedLabel.Visible = True
-                Timer1.Start()
-
+                Try
+                    LoadCXML(ofd.FileName)
+                    UpdateStatus()
+                    savedLabel.Text = "DATA LOADED"
+                    savedLabel.Visible = True
+                    Timer1.Start()
+                Catch ex As Exception
+                    MsgBox("Cannot load this file. Looks like wrong format.")
+                End Try
             End If
         End Using
     End Sub

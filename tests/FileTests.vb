@@ -31,7 +31,15 @@ Public Class FileTests
         Dim Main = StartForm1()
         Try
             AddCargo(Main)
+            ' Tests run as root, so a folder in the file's place stands for a write-protected one.
+            Dim Table = Path.Combine(Folder, "CurrentTable.dago")
+            File.Delete(Table)
+            Directory.CreateDirectory(Table)
             Main.ToolStripButton4.PerformClick()
+            Directory.Delete(Table)
+            Assert.Equal("!!!   NOT SAVED   !!!", Main.savedLabel.Text)
+            Main.ToolStripButton4.PerformClick()
+            Assert.Equal("SAVED", Main.savedLabel.Text)
             Assert.Equal(Rows(Main), File.ReadAllLines(Path.Combine(Folder, "CurrentTable.dago")).Select(Function(l) l.Replace(vbTab, "|")))
         Finally
             CloseForm1()
@@ -60,6 +68,7 @@ Public Class FileTests
         Dim Main = StartForm1()
         Try
             AddCargo(Main)
+            Main.DGV.Rows(0).Cells(10).Value = "Keep <cool> & dry"
             Dim Before = Rows(Main)
             Dim Cxml = Path.Combine(Folder, "cargo.cxml")
             SaveAs(Main.CXMLMacs3NETToolStripMenuItem, Cxml)
@@ -78,6 +87,9 @@ Public Class FileTests
             Assert.Equal(Lower(Before), Lower(Rows(Main)))
             Assert.Equal(New Object() {True, True}, Checks(Main))
             Assert.True(Main.ToolStripButton2.Enabled)
+
+            Reopen(Main, Main.ToolStripMenuItem2, WriteFile("broken.cxml", "not a CXML"))
+            Assert.Equal("Cannot load this file. Looks like wrong format.", Messages.Last)
         Finally
             CloseForm1()
         End Try

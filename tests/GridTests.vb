@@ -11,8 +11,11 @@ Public Class GridTests
             Main.ToolStripButton1.PerformClick()
             TypeInto(Main, 0, 4, "1005")
             Assert.Equal("-|2.3|8|False|AMMONIA, ANHYDROUS|F-C, S-U|Colourless liquefied gas with a pungent odour. Toxic and corrosive.", Looked(Main))
-            TypeInto(Main, 0, 4, "9999")
-            Assert.Equal("||||||", Looked(Main).Replace("False", ""))
+            ' An empty cell clears the row too, and does not take the first record.
+            For Each Unknown In {"9999", ""}
+                TypeInto(Main, 0, 4, Unknown)
+                Assert.Equal("||||||", Looked(Main).Replace("False", ""))
+            Next
         Finally
             CloseForm1()
         End Try
@@ -36,16 +39,18 @@ Public Class GridTests
             Assert.Equal("Packing Groups for UN 1993: 1, 2, 3", Listed)
             Assert.Equal("2|3||False|FLAMMABLE LIQUID, N.O.S.|F-E, S-E|Flash point below 23 C.", Looked(Main))
 
-            ' A UN number without records opens no dialog.
-            Listed = Nothing
-            TypeInto(Main, 0, 4, "9999")
-            Answer(Sub(Dialog)
-                       Listed = Dialog.Text
-                       Dialog.Close()
-                   End Sub)
-            Raise(Main.DGV, "OnCellContentClick", New DataGridViewCellEventArgs(12, 0))
-            Pump()
-            Assert.Null(Listed)
+            ' A UN number without records, or text that is no number, opens no dialog.
+            For Each Unknown In {"9999", "x"}
+                Listed = Nothing
+                TypeInto(Main, 0, 4, Unknown)
+                Answer(Sub(Dialog)
+                           Listed = Dialog.Text
+                           Dialog.Close()
+                       End Sub)
+                Raise(Main.DGV, "OnCellContentClick", New DataGridViewCellEventArgs(12, 0))
+                Pump()
+                Assert.Null(Listed)
+            Next
         Finally
             CloseForm1()
         End Try

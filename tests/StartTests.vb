@@ -5,7 +5,13 @@ Public Class StartTests
 
     <Fact>
     Public Sub StartShowsTheDatabaseCountAndRefusesTheRunnersArgument()
-        Dim Main = StartForm1()
+        StartForm1()
+        CloseForm1()
+        ' The database is only read, so the start works while another program reads it too.
+        Dim Main As Form1
+        Using Reader = File.OpenRead(Bin)
+            Main = StartForm1()
+        End Using
         Try
             Assert.True(Main.Visible)
             Assert.Equal(File.ReadAllLines(Path.Combine(Folder, "Data", "DagosDB.txt")).Length - 1, Main.Dagos.Count)
