@@ -324,8 +324,8 @@ Public Class Form1
         On Error Resume Next
 
         ' Column 4 is the UN number. The first matching record fills columns 12 to 18, and an
-        ' unknown number, an empty cell or other text clears them so nothing from the previous UN stays behind. MP gets False
-        ' rather than "" because it is a check box column.
+        ' unknown number, an empty cell or other text clears them so nothing from the previous UN
+        ' stays behind. MP gets False rather than "" because it is a check box column.
         If e.ColumnIndex = 4 Then
             Dim Found As Boolean = False
 
