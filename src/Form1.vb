@@ -550,36 +550,34 @@ Public Class Form1
         DGV.Rows.Clear()
 
         For Each xNode As XmlNode In doc.DocumentElement.ChildNodes
-            Dim RecNode = xNode.Name
-            Select Case RecNode
+            Select Case xNode.Name
 
                 Case "Dago"
 
                     DGV.Rows.Add()
-                    Dim rowCount = DGV.Rows.Count - 1
+                    Dim rowIndex = DGV.Rows.Count - 1
 
                     For Each xNode2 As XmlNode In xNode.ChildNodes
 
-                        Dim RecNode2 = xNode2.Name
-                        Select Case RecNode2
+                        Select Case xNode2.Name
 
-                            Case "UNNo" : DGV.Rows(rowCount).Cells(4).Value = xNode2.InnerText
-                            Case "NetWeight" : DGV.Rows(rowCount).Cells(5).Value = xNode2.InnerText
-                            Case "NoOfPacking" : DGV.Rows(rowCount).Cells(6).Value = xNode2.InnerText
-                            Case "PackageType" : DGV.Rows(rowCount).Cells(7).Value = xNode2.InnerText
-                            Case "LimitedQuantity" : DGV.Rows(rowCount).Cells(8).Value = CBool(xNode2.InnerText)
-                            Case "FlashPointMin" : DGV.Rows(rowCount).Cells(9).Value = xNode2.InnerText
-                            Case "PlannerRNTxt" : DGV.Rows(rowCount).Cells(10).Value = xNode2.InnerText
-                            Case "EmergencyPhone" : DGV.Rows(rowCount).Cells(11).Value = xNode2.InnerText
+                            Case "UNNo" : DGV.Rows(rowIndex).Cells(4).Value = xNode2.InnerText
+                            Case "NetWeight" : DGV.Rows(rowIndex).Cells(5).Value = xNode2.InnerText
+                            Case "NoOfPacking" : DGV.Rows(rowIndex).Cells(6).Value = xNode2.InnerText
+                            Case "PackageType" : DGV.Rows(rowIndex).Cells(7).Value = xNode2.InnerText
+                            Case "LimitedQuantity" : DGV.Rows(rowIndex).Cells(8).Value = CBool(xNode2.InnerText)
+                            Case "FlashPointMin" : DGV.Rows(rowIndex).Cells(9).Value = xNode2.InnerText
+                            Case "PlannerRNTxt" : DGV.Rows(rowIndex).Cells(10).Value = xNode2.InnerText
+                            Case "EmergencyPhone" : DGV.Rows(rowIndex).Cells(11).Value = xNode2.InnerText
                             ' A packing group of 0 is shown as "-", the same form the database
                             ' lookup uses.
-                            Case "PackingGroup" : DGV.Rows(rowCount).Cells(12).Value = xNode2.InnerText.Replace(0, "-")
-                            Case "Class" : DGV.Rows(rowCount).Cells(13).Value = xNode2.InnerText
-                            Case "SubLabel1" : DGV.Rows(rowCount).Cells(14).Value = xNode2.InnerText.Replace("-", "")
+                            Case "PackingGroup" : DGV.Rows(rowIndex).Cells(12).Value = xNode2.InnerText.Replace(0, "-")
+                            Case "Class" : DGV.Rows(rowIndex).Cells(13).Value = xNode2.InnerText
+                            Case "SubLabel1" : DGV.Rows(rowIndex).Cells(14).Value = xNode2.InnerText.Replace("-", "")
                             ' Any MarPol text other than "0" checks the box.
-                            Case "MarPol" : Dim Marpollo As Boolean = IIf(xNode2.InnerText = 0, False, True) : DGV.Rows(rowCount).Cells(15).Value = Marpollo
-                            Case "TechnicalName" : DGV.Rows(rowCount).Cells(16).Value = xNode2.InnerText
-                            Case "EmS" : DGV.Rows(rowCount).Cells(17).Value = xNode2.InnerText
+                            Case "MarPol" : DGV.Rows(rowIndex).Cells(15).Value = xNode2.InnerText <> 0
+                            Case "TechnicalName" : DGV.Rows(rowIndex).Cells(16).Value = xNode2.InnerText
+                            Case "EmS" : DGV.Rows(rowIndex).Cells(17).Value = xNode2.InnerText
                             ' Container details are copied into each row by matching the Dago's
                             ' EID text with the first child EID of each Containers element.
                             Case "EID"
@@ -590,10 +588,10 @@ Public Class Form1
 
                                                 For Each Node3 As XmlNode In Node2.ChildNodes
                                                     Select Case Node3.Name
-                                                        Case "IdNumber" : DGV.Rows(rowCount).Cells(0).Value = Node3.InnerText
-                                                        Case "ISOType" : DGV.Rows(rowCount).Cells(1).Value = Node3.InnerText
-                                                        Case "POL" : DGV.Rows(rowCount).Cells(2).Value = Node3.InnerText
-                                                        Case "POD" : DGV.Rows(rowCount).Cells(3).Value = Node3.InnerText
+                                                        Case "IdNumber" : DGV.Rows(rowIndex).Cells(0).Value = Node3.InnerText
+                                                        Case "ISOType" : DGV.Rows(rowIndex).Cells(1).Value = Node3.InnerText
+                                                        Case "POL" : DGV.Rows(rowIndex).Cells(2).Value = Node3.InnerText
+                                                        Case "POD" : DGV.Rows(rowIndex).Cells(3).Value = Node3.InnerText
                                                     End Select
                                                 Next
 
