@@ -706,8 +706,8 @@ Public Class Form1
         DGV.EndEdit()
 
 
-        Using ofd As New SaveFileDialog With {.Title = "Save Table", .Filter = "Table Data(*.dago)|*.dago"}
-            If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
+        Using sfd As New SaveFileDialog With {.Title = "Save Table", .Filter = "Table Data(*.dago)|*.dago"}
+            If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim Text As New List(Of String)
 
 
@@ -723,7 +723,7 @@ Public Class Form1
                     Text.Add(Join(CSV_row, vbTab))
                 Next
 
-                IO.File.WriteAllLines(ofd.FileName, Text, Encoding.Default)
+                IO.File.WriteAllLines(sfd.FileName, Text, Encoding.Default)
 
                 savedLabel.Text = "SAVED"
                 savedLabel.Visible = True
@@ -736,9 +736,9 @@ Public Class Form1
 
 
     Private Sub CXMLMacs3NETToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CXMLMacs3NETToolStripMenuItem.Click
-        Using ofd As New SaveFileDialog With {.Title = "Save As CXML", .Filter = "CXML Cargo Date(*.cxml)|*.cxml"}
-            If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
-                SaveCXML(ofd.FileName)
+        Using sfd As New SaveFileDialog With {.Title = "Save As CXML", .Filter = "CXML Cargo Date(*.cxml)|*.cxml"}
+            If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
+                SaveCXML(sfd.FileName)
                 UpdateStatus()
             End If
         End Using
