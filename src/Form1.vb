@@ -227,13 +227,13 @@ Public Class Form1
 
             Dim item As DaGo
             item.UNNo = CInt(SLine(0).Trim)
-            item.Class = (SLine(1).Trim)
-            item.SubClass = (SLine(2).Trim)
+            item.Class = SLine(1).Trim
+            item.SubClass = SLine(2).Trim
             item.MP = CBool(SLine(3).Trim)
             item.PG = CInt(SLine(4).Trim)
-            item.TechName = (SLine(5).Trim)
-            item.EMS = (SLine(6).Trim)
-            item.Description = (SLine(7).Trim)
+            item.TechName = SLine(5).Trim
+            item.EMS = SLine(6).Trim
+            item.Description = SLine(7).Trim
             Me.Dagos.Add(item)
         Next
 
@@ -270,7 +270,7 @@ Public Class Form1
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         DGV.Rows.Add()
-        DGV.Rows(DGV.Rows.Count - 1).Cells(0).Selected = 1
+        DGV.Rows(DGV.Rows.Count - 1).Cells(0).Selected = True
 
         ' DELETE stays enabled only while rows exist.
         If DGV.Rows.Count > 0 Then ToolStripButton2.Enabled = True Else ToolStripButton2.Enabled = False
@@ -452,7 +452,7 @@ Public Class Form1
             Dim Packing_Group As Object
             Try
                 ' This reverses the display form of PG, so "-" becomes "0" and "2" stays "2".
-                Packing_Group = (Convert.ToString(DGV.Rows(i).Cells(12).Value)).Replace("-", 0)
+                Packing_Group = Convert.ToString(DGV.Rows(i).Cells(12).Value).Replace("-", 0)
             Catch ex As Exception
                 Packing_Group = 0
             End Try
@@ -462,7 +462,7 @@ Public Class Form1
             Dim Pack_Type = DGV.Rows(i).Cells(7).Value
             Dim LQ As String
             Try
-                LQ = (Convert.ToString(DGV.Rows(i).Cells(8).Value)).ToLower
+                LQ = Convert.ToString(DGV.Rows(i).Cells(8).Value).ToLower
             Catch ex As Exception
                 LQ = "false"
             End Try
@@ -475,7 +475,7 @@ Public Class Form1
             Dim Marpol As String
             Try
                 ' MarPol is written as 1 or 0, and LQ above is written as lowercase true or false.
-                Marpol = (Convert.ToString(DGV.Rows(i).Cells(15).Value)).Replace("True", "1").Replace("False", "0")
+                Marpol = Convert.ToString(DGV.Rows(i).Cells(15).Value).Replace("True", "1").Replace("False", "0")
             Catch ex As Exception
                 Marpol = 0
             End Try
