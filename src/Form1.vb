@@ -468,7 +468,7 @@ Public Class Form1
             End Try
             Dim Flash_Point = DGV.Rows(i).Cells(9).Value
             Dim Plan_Hint = DGV.Rows(i).Cells(10).Value
-            Dim Emerhency_Phone = DGV.Rows(i).Cells(11).Value
+            Dim Emergency_Phone = DGV.Rows(i).Cells(11).Value
             Dim [Class] = DGV.Rows(i).Cells(13).Value
             Dim subClass = DGV.Rows(i).Cells(14).Value
 
@@ -499,7 +499,7 @@ Public Class Form1
                 If Not IsDBNull(LQ) Then If LQ <> "" Then .Add("    <LimitedQuantity>" & LQ & "</LimitedQuantity>")
                 If Not IsDBNull(Flash_Point) Then If Flash_Point <> "" Then .Add("    <FlashPointMin>" & SecurityElement.Escape(Flash_Point) & "</FlashPointMin>")
                 If Not IsDBNull(Plan_Hint) Then If Plan_Hint <> "" Then .Add("    <PlannerRNTxt>" & SecurityElement.Escape(Plan_Hint) & "</PlannerRNTxt>")
-                If Not IsDBNull(Emerhency_Phone) Then If Emerhency_Phone <> "" Then .Add("    <EmergencyPhone>" & SecurityElement.Escape(Emerhency_Phone) & "</EmergencyPhone>")
+                If Not IsDBNull(Emergency_Phone) Then If Emergency_Phone <> "" Then .Add("    <EmergencyPhone>" & SecurityElement.Escape(Emergency_Phone) & "</EmergencyPhone>")
                 If Not IsDBNull([Class]) Then If [Class] <> "" Then .Add("    <Class>" & SecurityElement.Escape([Class]) & "</Class>")
                 ' SubEntry and SubLabel1 are written only for a numeric sub-class such as "6.1". A
                 ' text or empty sub-class writes neither.
