@@ -40,7 +40,7 @@ Public Class FileTests
             Assert.Equal("!!!   NOT SAVED   !!!", Main.savedLabel.Text)
             Main.ToolStripButton4.PerformClick()
             Assert.Equal("SAVED", Main.savedLabel.Text)
-            Assert.Equal(Rows(Main), File.ReadAllLines(Path.Combine(Folder, "CurrentTable.dago")).Select(Function(l) l.Replace(vbTab, "|")))
+            Assert.Equal(Rows(Main), File.ReadAllLines(Table).Select(Function(l) l.Replace(vbTab, "|")))
         Finally
             CloseForm1()
         End Try
